@@ -43,7 +43,6 @@ Namespace My
             End Get
         End Property
     End Class
-End Namespace
 
 
 <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
@@ -57,3 +56,4 @@ Friend Module SettingsModule
         End Get
     End Property
 End Module
+End Namespace
