@@ -37,18 +37,18 @@ Public Class ExportForm
 
     Private Sub ExportForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Icon = ImageResources.cpFontCreatorIcon
-        Dim lvedSelection As LabeledText = Dialogs.Forms.MainForm.ddl_Size.SelectedValue
-        Me._font = Dialogs.Forms.MainForm._font
+        Dim lvedSelection As LabeledText = My.Forms.MainForm2.CodePageCombo.SelectedValue
+        Me._font = My.Forms.MainForm2.CurrentFont
         Me.CharMapView.CodePage = lvedSelection.Id
         Me.CharMapView.Editable = False
-        With Dialogs.Forms.MainForm.CharMapView
+        With My.Forms.MainForm2.CharMapView
             For CharacterCode As Integer = 0 To 255
-                If Dialogs.Forms.MainForm.RangeCheckBox.Checked Then
+                If My.Forms.MainForm2.FT800Option.Checked Then
                     ' In range mode, exactly the codes from _firstCode to _lastCode are checked.
                     ' Otherwise the main form's check marks are copied.
-                    Me.CharMapView.Checked(CByte(CharacterCode)) = If(CharacterCode >= Me._firstCode And CharacterCode <= Me._lastCode, True, False)
+                    Me.CharMapView.IsSelected(CByte(CharacterCode)) = If(CharacterCode >= Me._firstCode And CharacterCode <= Me._lastCode, True, False)
                 Else
-                    Me.CharMapView.Checked(CByte(CharacterCode)) = If(.Checked(CByte(CharacterCode)), True, False)
+                    Me.CharMapView.IsSelected(CByte(CharacterCode)) = If(.IsSelected(CByte(CharacterCode)), True, False)
                 End If
             Next CharacterCode
         End With
@@ -160,7 +160,7 @@ Public Class ExportForm
 
             ' Only checked glyphs widen the shared box. bou(0) is taken as the lower corner and
             ' bou(1) as the upper.
-            If Me.CharMapView.Checked(Me._glyphs(Index).Index) Then
+            If Me.CharMapView.IsSelected(Me._glyphs(Index).Index) Then
 
                 Dim bou As Point() = Me._glyphs(Index).GetContentBounds()
 

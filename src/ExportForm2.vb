@@ -15,11 +15,11 @@ Public Class ExportForm2
 
     Private Sub CopyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyButton.Click
         If MainTabs.SelectedTab.Equals(CodeTab) = True Then
-            Clipboard.SetText(CodeText.Text)
+            System.Windows.Forms.Clipboard.SetText(CodeText.Text)
         ElseIf MainTabs.SelectedTab.Equals(BytesTab) = True Then
-            Clipboard.SetText(BytesText.Text)
+            System.Windows.Forms.Clipboard.SetText(BytesText.Text)
         ElseIf MainTabs.SelectedTab.Equals(PascalTab) = True Then
-            Clipboard.SetText(PascalText.Text)
+            System.Windows.Forms.Clipboard.SetText(PascalText.Text)
         End If
     End Sub
 

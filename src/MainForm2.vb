@@ -51,14 +51,14 @@ Public Class MainForm2
             p = System.Diagnostics.Process.Start("https://glyphtools.example/")
         ElseIf e.KeyCode = Keys.F2 Then
             Dim Result As DialogResult
-            Result = CreditsDlg.ShowDialog()
+            Result = AboutForm.ShowDialog()
         End If
     End Sub
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Set the icon for the form.  
-        Me.Icon = ImageResources.weldeVanCreatorIcon
+        Me.Icon = ImageResources.cpFontCreatorIcon
 
 
         Rows.Add(New LabeledText(1250, "Central European"))
@@ -191,7 +191,7 @@ Public Class MainForm2
             If bmpwidth > maxwidth Then maxwidth = bmpwidth
 
             ' if it is enumerated in the range then call either select or deselect.
-            If CharMapView.Selected(idx) Then
+            If CharMapView.IsSelected(idx) Then
                 used(idx) = True
                 If idx < minIndex Then minIndex = idx
                 If idx > maxIndex Then maxIndex = idx
@@ -350,7 +350,7 @@ Public Class MainForm2
     End Sub
 
     Private Sub lblTrace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusDialogLink.Click
-        CreditsDlg.ShowDialog()
+        AboutForm.ShowDialog()
     End Sub
 
     Private Sub SpeciaL_IDSpectator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusLink.Click

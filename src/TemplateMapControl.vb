@@ -306,12 +306,15 @@ Public Class TemplateMapControl
     ''' <summary>
     ''' Selection is read from the colour, where Lime means selected.
     ''' </summary>
-    Public ReadOnly Property IsSelected(ByVal index As Byte) As Boolean
+    Public Property IsSelected(ByVal index As Byte) As Boolean
         Get
             If cellLabels(index).BackColor = Color.Lime Then Return True
 
             Return False
         End Get
+        Set(ByVal value As Boolean)
+            cellLabels(index).BackColor = If(value, Color.Lime, SystemColors.Window)
+        End Set
     End Property
 
 
