@@ -11,7 +11,7 @@ Partial Public Class PixelCanvas
     End Sub
 
     'Magnitude Property
-    Private m_PixelSize As Integer
+    Private m_PixelSize As Integer = 8
 
     Private m_LastPoint As Point
 
