@@ -200,7 +200,7 @@ Public Class MonoBitmap
             Me.MinX = 0
             Me.MaxX = 0
             Me.MinY = 0
-            Me.MaxX = 0
+            Me.MaxY = 0
             Me.Width = 0
             Me.Height = 0
             Me.HasContent = False
