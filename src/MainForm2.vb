@@ -320,7 +320,7 @@ Public Class MainForm2
         If CharMapView.HoveredIndex <> -1 Then
             HoverLabel.Text = "Decimal: " + CStr(CharMapView.HoveredIndex) + " Hex Value: 0x" + Convert.ToString(CharMapView.HoveredIndex, 16).ToUpper().PadLeft(2, "0")
             ' Placed one cursor width to the right so the label does not sit under the pointer.
-            HoverLabel.Location = New Point(pt.X + Me.Cursor.Size.Width, pt.Y)
+            HoverLabel.Location = New Point(pt.X + SystemInformation.CursorSize.Width, pt.Y)
             HoverLabel.Visible = True
         Else
             HoverLabel.Visible = False
