@@ -86,7 +86,7 @@ Public Class ExportForm2
         Dim u32ByteLen As UInt32 = FontData.Length
         '     6-9: byte length of the font data
         '     10-13: total header length including the name
-        Dim u32GesLen As UInt32 = 6 + 2 + 4 + FontName.Length
+        Dim u32GesLen As UInt32 = 6 + 4 + 4 + 1 + FontName.Length
 
         Try
 
@@ -101,7 +101,7 @@ Public Class ExportForm2
             by = BitConverter.GetBytes(u32ByteLen)
             fs.Write(by, 0, by.Length)
 
-            ' Holds 12 plus the name's character count; for a 5-character name that is 17.
+            ' Holds 15 plus the name's character count; for a 5-character name that is 20.
             by = BitConverter.GetBytes(u32GesLen)
             fs.Write(by, 0, by.Length)
 
