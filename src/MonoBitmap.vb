@@ -345,7 +345,7 @@ Public Class MonoBitmap
                 ' moves it low: G = 0 at 2 bits gives 255 >> 6 = 3.
                 Dim d As Byte = CByte(((_image.GetPixel(ix, iy).G And mask) Xor 255) >> (8 - bitsOntByte))
                 ' Rows are packed back to back with no byte alignment.
-                Dim bitOffset As Integer = ((iy - Me.MinY) * (Me.MaxX - Me.MinX + 1) + (ix - x)) * bitsOntByte
+                Dim bitOffset As Integer = ((iy - Me.MinY) * (Me.MaxX - x + 1) + (ix - x)) * bitsOntByte
                 For px As Integer = bitOffset To bitOffset + bitsOntByte - 1
                     ' Bit i of d goes to bit px Mod 8 of byte px >> 3, so a pixel may span two
                     ' bytes.

@@ -81,6 +81,18 @@ Public Class MonoBitmapTests
         ' Levels 3,1,3 then 3,0,3 at two bits each, low bits first: the second row starts in
         ' bits 6-7 of the first byte.
         Assert.Equal(New Byte() {&HF7, &HC}, glyph.Data)
+
+        ' Packed from a column left of the ink, each row takes the three columns packed: levels
+        ' 0,3,3 on both rows.
+        Dim shifted = BlankGlyph(3, 2)
+        For Each p In {New Point(1, 0), New Point(2, 0), New Point(1, 1), New Point(2, 1)}
+            shifted.Image.SetPixel(p.X, p.Y, Color.Black)
+        Next
+        shifted.GetContentBounds()
+
+        shifted.PackGrayLevels(OutputKind.Option2, 0, 0, 2, 1)
+
+        Assert.Equal(New Byte() {&H3C, &HF}, shifted.Data)
     End Sub
 
 End Class
