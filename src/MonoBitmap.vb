@@ -336,9 +336,8 @@ Public Class MonoBitmap
             nBytes = GetBytesCount((Me.MaxX - x + 1) * (Me.MaxY - Me.MinY + 1) * bitsOntByte)
         End If
 
-        ' Bits are only ORed in below, so each pixel's bits start from the zeros of new elements;
-        ' Array.Resize carries over earlier contents.
-        Array.Resize(_binaryData, nBytes)
+        ' Bits are only ORed in below, so every pack starts from a zeroed buffer.
+        ReDim _binaryData(nBytes - 1)
         For iy As Integer = CInt(Me.MinY) To CInt(Me.MaxY)
             For ix As Integer = x To CInt(Me.MaxX)
                 ' Masking keeps the top bits, Xor inverts so black is the highest level, the shift

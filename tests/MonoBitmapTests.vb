@@ -93,6 +93,14 @@ Public Class MonoBitmapTests
         shifted.PackGrayLevels(OutputKind.Option2, 0, 0, 2, 1)
 
         Assert.Equal(New Byte() {&H3C, &HF}, shifted.Data)
+
+        ' Packing again after a pixel is erased drops it: levels 0,3,3 then 0,3,0.
+        shifted.Image.SetPixel(2, 1, Color.White)
+        shifted.GetContentBounds()
+
+        shifted.PackGrayLevels(OutputKind.Option2, 0, 0, 2, 1)
+
+        Assert.Equal(New Byte() {&H3C, &H3}, shifted.Data)
     End Sub
 
 End Class
