@@ -122,7 +122,12 @@ Public Class MainForm2
         ' Single-bit rendering keeps the preview in pure black and white.
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.SingleBitPerPixelGridFit
         g.DrawString(CurrentFont.Name, CurrentFont, Brushes.Black, pt, sf)
+        g.Dispose()
+        sf.Dispose()
+        ' The bitmap of the previous paint is released once the new one is shown.
+        Dim oldImage As Image = PreviewBox.Image
         PreviewBox.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
 
     End Sub
