@@ -94,7 +94,7 @@ Public Class TemplateMapControl
             With Me.TemplateMap
                 ' Each byte is converted on its own from the single-byte code page into the UTF-8
                 ' bytes that display it.
-                Dim ch As Byte() = System.Text.Encoding.Convert(System.Text.Encoding.GetEncoding(1251), System.Text.Encoding.UTF8, {CByte(i)})
+                Dim ch As Byte() = System.Text.Encoding.Convert(System.Text.Encoding.GetEncoding(_codePage), System.Text.Encoding.UTF8, {CByte(i)})
 
 
                 cellLabels(i) = New Label
