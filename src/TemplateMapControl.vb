@@ -167,7 +167,8 @@ Public Class TemplateMapControl
 
     ''' <summary>
     ''' A left click toggles the cell between Window and Lime and keeps SelectedCells in step. The
-    ''' Contains check keeps the list free of duplicates.
+    ''' Contains check keeps the list free of duplicates. A right click clears the cell and drops it
+    ''' from the list.
     ''' </summary>
     Private Sub CellLabel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
@@ -198,6 +199,7 @@ Public Class TemplateMapControl
             End If
         ElseIf e.Button = Windows.Forms.MouseButtons.Right Then
             lbl.BackColor = SystemColors.Window
+            SelectedCells.Remove(CByte(Array.IndexOf(cellLabels, lbl)))
         End If
 
 
