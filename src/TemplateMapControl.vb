@@ -125,7 +125,6 @@ Public Class TemplateMapControl
                 If i >= 32 Then AddHandler cellLabels(i).MouseDown, AddressOf CellLabel_MouseDown
                 AddHandler cellLabels(i).MouseMove, AddressOf CellLabel_MouseMove
                 AddHandler cellLabels(i).MouseEnter, AddressOf CellLabel_MouseEnter
-                AddHandler cellLabels(i).MouseEnter, AddressOf CellLabel_MouseEnter
                 AddHandler cellLabels(i).MouseDoubleClick, AddressOf CellLabel_MouseDoubleClick
             End With
 
