@@ -6,7 +6,10 @@ Module GlyphBitmapTools
         Dim glyph As New Bitmap(32, 32)
         Dim canvas As Graphics = Graphics.FromImage(glyph)
 
-        canvas.DrawString(Chr(charCode), glyphFont, New SolidBrush(foreColor), 6, 6)
+        Dim brush As New SolidBrush(foreColor)
+        canvas.DrawString(Chr(charCode), glyphFont, brush, 6, 6)
+        brush.Dispose()
+        canvas.Dispose()
         ' Text starts at (6,6), so the corner pixel still holds the untouched background. Every
         ' pixel of that colour turns transparent.
         Dim backgroundColor As Color = glyph.GetPixel(0, 0)

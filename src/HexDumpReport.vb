@@ -532,6 +532,7 @@ Module HexDumpReport
         ' DrawImage with a Point draws at the image's physical size, so an image whose DPI differs
         ' from bm's comes out scaled.
         g.DrawImage(img, pt)
+        g.Dispose()
     End Sub
 
 End Module

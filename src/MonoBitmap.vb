@@ -77,6 +77,7 @@ Public Class MonoBitmap
         End If
 
         g.DrawString(HexDumpReport.DecodeByte(ch, code), font, Brushes.Black, New PointF(0, 0), sf)
+        g.Dispose()
 
     End Sub
 
