@@ -404,6 +404,7 @@ Public Class ExportForm
             exportDialog.SaveBinaryButton.Visible = False
         End If
         Dim result As DialogResult = exportDialog.ShowDialog(Me)
+        exportDialog.Dispose()
 
 
     End Sub
