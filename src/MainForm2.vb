@@ -11,7 +11,7 @@ Public Class MainForm2
     Private StartX As UInt16 = 0
     Private StartY As UInt16 = 0
 
-    Private Sub btnFontDialog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontDialogButton.Click
+    Private Sub FontDialogButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontDialogButton.Click
         Dim bmp As Bitmap
         Dim dlg As New FontDialog()
         Dim Result As DialogResult
@@ -39,10 +39,10 @@ Public Class MainForm2
         End If
     End Sub
 
-    Private Sub CharMap1_MouseSelectChanged() Handles CharMapView.Left
+    Private Sub CharMapView_Left() Handles CharMapView.Left
     End Sub
 
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub MainForm2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so the form sees every key first and marks all of them handled, not
         ' just F1 and F2.
         e.Handled = True
@@ -55,7 +55,7 @@ Public Class MainForm2
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Set the icon for the form.  
         Me.Icon = ImageResources.cpFontCreatorIcon
@@ -78,11 +78,11 @@ Public Class MainForm2
         End Try
     End Sub
 
-    Private Sub CharMap1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles CharMapView.Load
+    Private Sub CharMapView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles CharMapView.Load
 
     End Sub
 
-    Private Sub cmbCodePages_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CodePageCombo.SelectedIndexChanged
+    Private Sub CodePageCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CodePageCombo.SelectedIndexChanged
         ' SelectedIndexChanged can fire while the DataSource is being bound in Load.
         If CharMapView Is Nothing Then Exit Sub
         ' With no ValueMember set, SelectedValue is the LabeledText item itself.
@@ -90,12 +90,12 @@ Public Class MainForm2
         CharMapView.CodePage = cp.Id
     End Sub
 
-    Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton.Click
+    Private Sub SelectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton.Click
         ' The up-down controls limit both bounds to 32 to 255.
         Dim cst = CharMapView.SelectRange(StartUpDown.Value, EndUpDown.Value)
     End Sub
 
-    Private Sub btnDeselect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeselectButton.Click
+    Private Sub DeselectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeselectButton.Click
         Dim dst = CharMapView.ClearRange(StartUpDown.Value, EndUpDown.Value)
     End Sub
 
@@ -136,7 +136,7 @@ Public Class MainForm2
     ''' Builds one MonoBitmap per selected code-page byte, checks that at least one has ink, and
     ''' hands the list, format and code range to a new ExportForm.
     ''' </summary>
-    Private Sub btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GenerateButton.Click
+    Private Sub GenerateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GenerateButton.Click
         Dim cp As LabeledText = CodePageCombo.SelectedValue
         Dim frm As ExportForm
         Dim IsSelected As Boolean
@@ -317,7 +317,7 @@ Public Class MainForm2
     End Sub
 
     Private Sub DrawHover() Handles CharMapView.SelectionChanged
-        ' Write the offset for the CharMap1's cursor
+        ' Write the offset for the CharMapView's cursor
         Dim pt As Point = Me.PointToClient(Control.MousePosition)
 
         ' HoveredIndex is -1 when no cell is under the cursor. The hex value is padded to two
@@ -333,16 +333,16 @@ Public Class MainForm2
 
     End Sub
 
-    Private Sub Form1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
+    Private Sub MainForm2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
         HoverLabel.Visible = False
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub MainForm2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' Draw the sample font
         DrawSample()
     End Sub
 
-    Private Sub ssi_ID_Trace(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusBar.MouseEnter
+    Private Sub StatusBar_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusBar.MouseEnter
 
 
         HoverLabel.Visible = False
@@ -350,15 +350,15 @@ Public Class MainForm2
 
     End Sub
 
-    Private Sub PictureBox2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviewBox.MouseEnter
+    Private Sub PreviewBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviewBox.MouseEnter
         HoverLabel.Visible = False
     End Sub
 
-    Private Sub lblTrace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusDialogLink.Click
+    Private Sub StatusDialogLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusDialogLink.Click
         AboutForm.ShowDialog()
     End Sub
 
-    Private Sub SpeciaL_IDSpectator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusLink.Click
+    Private Sub StatusLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusLink.Click
         Dim p As Process = System.Diagnostics.Process.Start("https://glyphtools.example/")
 
     End Sub
