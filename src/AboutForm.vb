@@ -17,8 +17,7 @@ Partial Public Class AboutForm
     End Sub
 
     Private Sub WebsiteLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles WebsiteLink.LinkClicked
-        Dim p As Process
-        p = Process.Start("http://downloads.example/cpinstall")
+        Process.Start("http://downloads.example/cpinstall")
     End Sub
 
     Private Sub Banner_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Banner.Click

@@ -201,9 +201,7 @@ Public Class ExportForm
             End If
         Next t
         If Not GotSomething Then
-            Dim rs As MsgBoxResult
-
-            rs = MsgBox(StringTable.ReadString(1776), MsgBoxStyle.Critical, StringTable.ReadString(1510))
+            MsgBox(StringTable.ReadString(1776), MsgBoxStyle.Critical, StringTable.ReadString(1510))
             Return
         End If
 
@@ -403,7 +401,7 @@ Public Class ExportForm
                                                                          Me._maxY)
             exportDialog.SaveBinaryButton.Visible = False
         End If
-        Dim result As DialogResult = exportDialog.ShowDialog(Me)
+        exportDialog.ShowDialog(Me)
         exportDialog.Dispose()
 
 
@@ -427,7 +425,7 @@ Public Class ExportForm
     Private Sub BrowseButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BrowseButton.Click
         Dim saveDialog As New FolderBrowserDialog
         saveDialog.ShowNewFolderButton = True
-        Dim folderResult As DialogResult = saveDialog.ShowDialog
+        saveDialog.ShowDialog()
 
         ' SelectedPath stays empty when nothing is chosen. Every glyph is saved, not just the
         ' checked ones. The first failing save stops the loop, and files already written remain.
@@ -438,11 +436,9 @@ Public Class ExportForm
                 Next glyph
                 'All finished
 
-                Dim rearl As MsgBoxResult
-                rearl = MsgBox(StringTable.ReadString(1931), MsgBoxStyle.Information, StringTable.ReadString(1418))
+                MsgBox(StringTable.ReadString(1931), MsgBoxStyle.Information, StringTable.ReadString(1418))
             Catch ex As Exception
-                Dim rearl As MsgBoxResult
-                rearl = MsgBox(ex.Message, MsgBoxStyle.Critical, StringTable.ReadString(1510))
+                MsgBox(ex.Message, MsgBoxStyle.Critical, StringTable.ReadString(1510))
             End Try
         End If
 

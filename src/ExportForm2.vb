@@ -45,7 +45,7 @@ Public Class ExportForm2
             curText = PascalText.Text
         End If
 
-        Dim w = sfd.ShowDialog()
+        sfd.ShowDialog()
         ' A cancelled dialog leaves FileName empty, so this check skips the write.
         If sfd.FileName.Length > 0 Then
             Try
@@ -55,7 +55,7 @@ Public Class ExportForm2
                 sw.Flush()
                 sw.Close()
 
-                Dim answer = MsgBox("File saved.", vbInformation, "hooray")
+                MsgBox("File saved.", vbInformation, "hooray")
 
             Catch ex As Exception
                 MsgBox("Unable to write file. " & ex.Message, MsgBoxStyle.Critical, "ERROR!")
@@ -73,7 +73,7 @@ Public Class ExportForm2
 
         sfd.Filter = "resource file (*.res)|*.res"
 
-        Dim w = sfd.ShowDialog()
+        sfd.ShowDialog()
         If sfd.FileName.Length = 0 Then
             Return
         End If

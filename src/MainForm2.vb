@@ -12,11 +12,9 @@ Public Class MainForm2
     Private StartY As UInt16 = 0
 
     Private Sub FontDialogButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontDialogButton.Click
-        Dim bmp As Bitmap
         Dim dlg As New FontDialog()
         Dim Result As DialogResult
         Result = Nothing
-        bmp = Nothing
 
         If CurrentFont IsNot Nothing Then
             dlg.Font = CurrentFont
@@ -29,8 +27,7 @@ Public Class MainForm2
             ' (None), so the current font is kept.
             Result = dlg.ShowDialog()
         Catch ex As ArgumentException
-            Dim MsgResult As MsgBoxResult
-            MsgResult = MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
 
         If Result = DialogResult.OK Then
@@ -47,11 +44,9 @@ Public Class MainForm2
         ' just F1 and F2.
         e.Handled = True
         If e.KeyCode = Keys.F1 Then
-            Dim p As Process
-            p = System.Diagnostics.Process.Start("https://glyphtools.example/")
+            System.Diagnostics.Process.Start("https://glyphtools.example/")
         ElseIf e.KeyCode = Keys.F2 Then
-            Dim Result As DialogResult
-            Result = AboutForm.ShowDialog()
+            AboutForm.ShowDialog()
         End If
     End Sub
 
@@ -92,11 +87,11 @@ Public Class MainForm2
 
     Private Sub SelectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton.Click
         ' The up-down controls limit both bounds to 32 to 255.
-        Dim cst = CharMapView.SelectRange(StartUpDown.Value, EndUpDown.Value)
+        CharMapView.SelectRange(StartUpDown.Value, EndUpDown.Value)
     End Sub
 
     Private Sub DeselectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeselectButton.Click
-        Dim dst = CharMapView.ClearRange(StartUpDown.Value, EndUpDown.Value)
+        CharMapView.ClearRange(StartUpDown.Value, EndUpDown.Value)
     End Sub
 
     ''' <summary>
@@ -165,8 +160,6 @@ Public Class MainForm2
 
         ' Initialize the string format.     
         Dim sf As New System.Drawing.StringFormat
-        Dim chksums As Byte() = Nothing
-        Dim Data() As Byte = Nothing
         sf.Alignment = System.Drawing.StringAlignment.Near
         sf.LineAlignment = System.Drawing.StringAlignment.Near
 
@@ -206,8 +199,7 @@ Public Class MainForm2
 
         ' With nothing selected, the user is warned and no export form is shown.
         If IsSelected = False Then
-            Dim Result As MsgBoxResult
-            Result = MsgBox("There are no characters selected.  Please select at least on character.", MsgBoxStyle.Critical, "ERROR")
+            MsgBox("There are no characters selected.  Please select at least on character.", MsgBoxStyle.Critical, "ERROR")
             Exit Sub
 
         End If
@@ -266,8 +258,7 @@ Public Class MainForm2
 
         ' Stops before the export form opens if every glyph came out blank.
         If hasData = False Then
-            Dim Result As MsgBoxResult
-            Result = MsgBox("You selected some characters, but we could draw any of them.", MsgBoxStyle.Critical, "ERROR")
+            MsgBox("You selected some characters, but we could draw any of them.", MsgBoxStyle.Critical, "ERROR")
             Exit Sub
         End If
 
@@ -359,7 +350,7 @@ Public Class MainForm2
     End Sub
 
     Private Sub StatusLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusLink.Click
-        Dim p As Process = System.Diagnostics.Process.Start("https://glyphtools.example/")
+        System.Diagnostics.Process.Start("https://glyphtools.example/")
 
     End Sub
 End Class

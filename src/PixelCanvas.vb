@@ -98,9 +98,6 @@ Partial Public Class PixelCanvas
     Private Sub DrawCanvas()
         Dim g As Graphics = Me.CreateGraphics
         Dim shade As Byte
-        Dim rect As Rectangle = Me.ClientRectangle
-
-        Dim start As Integer = 0
         Dim x As Integer
         Dim y As Integer
 
