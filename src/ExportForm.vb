@@ -46,9 +46,9 @@ Public Class ExportForm
                 If My.Forms.MainForm2.FT800Option.Checked Then
                     ' In range mode, exactly the codes from _firstCode to _lastCode are checked.
                     ' Otherwise the main form's check marks are copied.
-                    Me.CharMapView.IsSelected(CByte(CharacterCode)) = If(CharacterCode >= Me._firstCode And CharacterCode <= Me._lastCode, True, False)
+                    Me.CharMapView.IsSelected(CByte(CharacterCode)) = CharacterCode >= Me._firstCode And CharacterCode <= Me._lastCode
                 Else
-                    Me.CharMapView.IsSelected(CByte(CharacterCode)) = If(.IsSelected(CByte(CharacterCode)), True, False)
+                    Me.CharMapView.IsSelected(CByte(CharacterCode)) = .IsSelected(CByte(CharacterCode))
                 End If
             Next CharacterCode
         End With
@@ -221,7 +221,7 @@ Public Class ExportForm
                     ' 1.
                     igly.Width = igly.MaxX - Me._minX + 1
                 Else
-                    igly.Width = (((Me._maxX - Me._minX + 1) \ 2) * 1) \ 2
+                    igly.Width = ((Me._maxX - Me._minX + 1) \ 2) \ 2
                     If igly.Width = 0 Then igly.Width = 1
                 End If
             Next igly
@@ -235,7 +235,7 @@ Public Class ExportForm
                 If igly.HasContent Then
                     igly.Width = igly.MaxX - Me._minX + 1
                 Else
-                    igly.Width = (((Me._maxX - Me._minX + 1) \ 2) * 1) \ 2
+                    igly.Width = ((Me._maxX - Me._minX + 1) \ 2) \ 2
                     If igly.Width = 0 Then igly.Width = 1
                 End If
             Next igly

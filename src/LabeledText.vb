@@ -9,6 +9,6 @@ Public Class LabeledText
     ''' List controls show an item through ToString, so the item appears as its Text.
     ''' </summary>
     Public Overrides Function ToString() As String
-        Return Text.ToString()
+        Return Text
     End Function
 End Class

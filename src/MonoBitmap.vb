@@ -221,14 +221,7 @@ Public Class MonoBitmap
         Dim m_data As Byte = 0
         Dim m_nbits As Integer = 0
         Dim m_nbyte As Integer = 0
-        Dim nBytes As Integer
-
-        If Me.HasContent Then
-            nBytes = GetBytesCount(Me.Width)
-        Else
-            nBytes = GetBytesCount(Me.Width)
-        End If
-
+        Dim nBytes As Integer = GetBytesCount(Me.Width)
 
         ' Each row takes nBytes whole bytes: a width of 10 gives 2 bytes and 16 pixels read per
         ' row.
