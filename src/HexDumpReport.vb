@@ -59,8 +59,8 @@ Module HexDumpReport
     ''' Writes the font header, a 4-byte index entry per code and each glyph's data as source text,
     ''' and copies every emitted byte into table in the same order.
     ''' </summary>
-    Public Function BuildDumpText(ByRef table() As Byte, charSet As String, f As Font, symbols As List(Of MonoBitmap), fromChar As UInt16,
-                                      toChar As UInt16, bitCount As Integer, minX As UInt16,
+    Public Function BuildDumpText(ByRef table() As Byte, textFormat As String, f As Font, symbols As List(Of MonoBitmap), fromChar As UInt16,
+                                      toChar As UInt16, fileSize As Integer, minX As UInt16,
                                       minY As UInt16, maxX As UInt16, maxY As UInt16) As String
         Dim tab As String = New String(" "c, 4)
         Dim i, j As Integer
@@ -81,13 +81,13 @@ Module HexDumpReport
                                              Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                              (CUShort(maxX - minX) + 1).ToString, (CUShort(maxY - minY) + 1).ToString)
 
-        ' A Nothing table is created with bitCount bytes and returned through ByRef, while a
+        ' A Nothing table is created with fileSize bytes and returned through ByRef, while a
         ' supplied table keeps its own size. Either way it must hold the 8 header bytes, 4 bytes
         ' per code from fromChar to toChar and every glyph's Data, or the writes below throw
         ' IndexOutOfRangeException.
-        If table Is Nothing Then Array.Resize(table, bitCount)
+        If table Is Nothing Then Array.Resize(table, fileSize)
 
-        Select Case charSet
+        Select Case textFormat
             Case StringTable.ReadString(1904)
                 prefix = StringTable.ReadString(3730)
                 datPrefix = String.Format(StringTable.ReadString(3735), header)
@@ -96,13 +96,13 @@ Module HexDumpReport
                 dataSymbol = StringTable.ReadString(3826)
             Case StringTable.ReadString(1909)
                 prefix = StringTable.ReadString(3869)
-                datPrefix = String.Format(StringTable.ReadString(3872), header, bitCount)
+                datPrefix = String.Format(StringTable.ReadString(3872), header, fileSize)
                 datSuffix = StringTable.ReadString(3925)
                 Ns = StringTable.ReadString(3928)
                 dataSymbol = StringTable.ReadString(3951)
             Case StringTable.ReadString(1914)
                 prefix = StringTable.ReadString(3869)
-                datPrefix = String.Format(StringTable.ReadString(3992), header, bitCount)
+                datPrefix = String.Format(StringTable.ReadString(3992), header, fileSize)
                 datSuffix = StringTable.ReadString(4061)
                 Ns = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
@@ -223,8 +223,8 @@ Module HexDumpReport
     ''' Follows the same pattern as BuildDumpText but fills no table. It writes a 12-byte header and
     ''' places a blank glyph ahead of the real glyph data.
     ''' </summary>
-    Public Function BuildDumpReport(charSet As String, f As Font, symbols As List(Of MonoBitmap), fromChar As UInt16,
-                                      toChar As UInt16, bitCount As Integer, minX As UInt16,
+    Public Function BuildDumpReport(textFormat As String, f As Font, symbols As List(Of MonoBitmap), fromChar As UInt16,
+                                      toChar As UInt16, fileSize As Integer, minX As UInt16,
                                       minY As UInt16, maxX As UInt16, maxY As UInt16) As String
         Dim tab As String = New String(" "c, 4)
         Dim i, j, k As Integer
@@ -245,7 +245,7 @@ Module HexDumpReport
 
         Dim bytes As Byte()
 
-        Select Case charSet
+        Select Case textFormat
             Case StringTable.ReadString(1904)
                 prefix = StringTable.ReadString(3730)
                 datPrefix = String.Format(StringTable.ReadString(4077),
@@ -261,7 +261,7 @@ Module HexDumpReport
                 datPrefix = String.Format(StringTable.ReadString(4162),
                                           Regex.Replace(f.Name, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
-                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, bitCount)
+                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(3925)
                 Ns = StringTable.ReadString(3928)
                 dataSymbol = StringTable.ReadString(3951)
@@ -271,7 +271,7 @@ Module HexDumpReport
                 datPrefix = String.Format(StringTable.ReadString(4239),
                                           Regex.Replace(f.Name, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
-                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, bitCount)
+                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(4061)
                 Ns = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
@@ -356,11 +356,11 @@ Module HexDumpReport
 
 
     ''' <summary>
-    ''' The header carries pointSize - 1 and the symbol count. It is followed by one glyph-position
+    ''' The header carries bitsPerPixel - 1 and the symbol count. It is followed by one glyph-position
     ''' byte per code, then a 6-byte bounds-and-offset record per glyph, then the glyph data.
     ''' </summary>
-    Public Function BuildDumpByMode(charSet As String, f As Font, style As OutputKind, symbols As List(Of MonoBitmap), fromChar As UInt16,
-                                  toChar As UInt16, bitCount As Integer, minX As UInt16,
+    Public Function BuildDumpByMode(textFormat As String, f As Font, style As OutputKind, symbols As List(Of MonoBitmap), fromChar As UInt16,
+                                  toChar As UInt16, fileSize As Integer, minX As UInt16,
                                   minY As UInt16, maxX As UInt16, maxY As UInt16) As String
 
         Dim tab As String = New String(" "c, 4)
@@ -371,27 +371,27 @@ Module HexDumpReport
         Dim datSuffix As String = ""
         Dim find As Boolean = False
         Dim builder As New StringBuilder("")
-        Dim pointSize As Byte
+        Dim bitsPerPixel As Byte
         Dim Ns As String = ""
         Dim dataSymbol As String = ""
 
 
         Select Case style
             Case OutputKind.Option1
-                pointSize = 1
+                bitsPerPixel = 1
             Case OutputKind.Option2
-                pointSize = 2
+                bitsPerPixel = 2
             Case OutputKind.Option3
-                pointSize = 3
+                bitsPerPixel = 3
             Case OutputKind.Option4
-                pointSize = 4
+                bitsPerPixel = 4
         End Select
 
 
         Dim bytes As Byte()
         Dim symbol As MonoBitmap
         Dim symbol2 As MonoBitmap
-        Select Case charSet
+        Select Case textFormat
             Case StringTable.ReadString(1904)
                 prefix = StringTable.ReadString(3730)
                 datPrefix = String.Format(StringTable.ReadString(4077),
@@ -406,7 +406,7 @@ Module HexDumpReport
                 datPrefix = String.Format(StringTable.ReadString(4162),
                                           Regex.Replace(f.Name, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
-                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, bitCount)
+                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(3925)
                 Ns = StringTable.ReadString(3928)
                 dataSymbol = StringTable.ReadString(3951)
@@ -415,7 +415,7 @@ Module HexDumpReport
                 datPrefix = String.Format(StringTable.ReadString(4239),
                                           Regex.Replace(f.Name, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
-                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, bitCount)
+                                          CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(4061)
                 Ns = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
@@ -423,9 +423,9 @@ Module HexDumpReport
 
         builder.Append(datPrefix & StringTable.ReadString(4066))
         builder.AppendLine(tab & AppendHexByte(prefix, 0) & StringTable.ReadString(4071))
-        ' pointSize stays 0 when style is none of Option1 to Option4, and CByte(0 - 1) then throws
+        ' bitsPerPixel stays 0 when style is none of Option1 to Option4, and CByte(0 - 1) then throws
         ' OverflowException.
-        builder.AppendLine(tab & AppendHexByte(prefix, CByte(pointSize - 1)) & StringTable.ReadString(4071))
+        builder.AppendLine(tab & AppendHexByte(prefix, CByte(bitsPerPixel - 1)) & StringTable.ReadString(4071))
 
         bytes = BitConverter.GetBytes(fromChar)
         builder.AppendLine(tab & AppendHexByte(prefix, bytes(0)) & StringTable.ReadString(4071) & AppendHexByte(prefix, bytes(1)) & StringTable.ReadString(4071))

@@ -298,21 +298,21 @@ Public Class MonoBitmap
     ''' </summary>
     Public Sub PackGrayLevels(encoding As OutputKind, x As Integer, ystart As Integer, xend As Integer, yend As Integer)
 
-        Dim bitsOntByte As Integer
+        Dim bitsPerPixel As Integer
         Dim mask As Byte
-        ' mask keeps the top bitsOntByte bits of the green value.
+        ' mask keeps the top bitsPerPixel bits of the green value.
         Select Case encoding
             Case OutputKind.Option1
-                bitsOntByte = 1
+                bitsPerPixel = 1
                 mask = &H80
             Case OutputKind.Option2
-                bitsOntByte = 2
+                bitsPerPixel = 2
                 mask = &HC0
             Case OutputKind.Option3
-                bitsOntByte = 3
+                bitsPerPixel = 3
                 mask = &HE0
             Case OutputKind.Option4
-                bitsOntByte = 4
+                bitsPerPixel = 4
                 mask = &HF0
         End Select
 
@@ -321,13 +321,13 @@ Public Class MonoBitmap
         If Me.HasContent Then
             ' Bit count covers x to MaxX on rows MinY to MaxY, rounded up to bytes: 5 columns, 7
             ' rows at 2 bits is 70 bits, 9 bytes.
-            nBytes = GetBytesCount((Me.MaxX - x + 1) * (Me.MaxY - Me.MinY + 1) * bitsOntByte)
+            nBytes = GetBytesCount((Me.MaxX - x + 1) * (Me.MaxY - Me.MinY + 1) * bitsPerPixel)
         Else
             Me.MinY = Me.MaxY
             Me.MinX = x
             ' VB evaluates * before \, so with xend - x = 10 this gives MaxX = x + 3.
             Me.MaxX = x + ((xend - x) \ 2) * 2 \ 3
-            nBytes = GetBytesCount((Me.MaxX - x + 1) * (Me.MaxY - Me.MinY + 1) * bitsOntByte)
+            nBytes = GetBytesCount((Me.MaxX - x + 1) * (Me.MaxY - Me.MinY + 1) * bitsPerPixel)
         End If
 
         ' Bits are only ORed in below, so every pack starts from a zeroed buffer.
@@ -336,10 +336,10 @@ Public Class MonoBitmap
             For ix As Integer = x To CInt(Me.MaxX)
                 ' Masking keeps the top bits, Xor inverts so black is the highest level, the shift
                 ' moves it low: G = 0 at 2 bits gives 255 >> 6 = 3.
-                Dim d As Byte = CByte(((_image.GetPixel(ix, iy).G And mask) Xor 255) >> (8 - bitsOntByte))
+                Dim d As Byte = CByte(((_image.GetPixel(ix, iy).G And mask) Xor 255) >> (8 - bitsPerPixel))
                 ' Rows are packed back to back with no byte alignment.
-                Dim bitOffset As Integer = ((iy - Me.MinY) * (Me.MaxX - x + 1) + (ix - x)) * bitsOntByte
-                For px As Integer = bitOffset To bitOffset + bitsOntByte - 1
+                Dim bitOffset As Integer = ((iy - Me.MinY) * (Me.MaxX - x + 1) + (ix - x)) * bitsPerPixel
+                For px As Integer = bitOffset To bitOffset + bitsPerPixel - 1
                     ' Bit i of d goes to bit px Mod 8 of byte px >> 3, so a pixel may span two
                     ' bytes.
                     _binaryData(px >> 3) = _binaryData(px >> 3) Or (GetBit(d, CByte(px - bitOffset)) << (px Mod 8))
@@ -362,10 +362,10 @@ Public Class MonoBitmap
     ''' <summary>
     ''' count dark pixels in target column
     ''' </summary>
-    Public Function CountDarkPixels(vpos As Integer, yStrart As Integer, yEnd As Integer)
+    Public Function CountDarkPixels(vpos As Integer, yStart As Integer, yEnd As Integer)
 
         Dim d As Integer = 0
-        For iy As Integer = yStrart To yEnd
+        For iy As Integer = yStart To yEnd
             ' Only pure black counts; grey pixels do not.
             If _image.GetPixel(vpos, iy).G = 0 Then
                 d += 1
