@@ -37,9 +37,9 @@ Public Class ExportForm
 
     Private Sub ExportForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Icon = ImageResources.cpFontCreatorIcon
-        Dim lvedSelection As LabeledText = My.Forms.MainForm2.CodePageCombo.SelectedValue
+        Dim codePageItem As LabeledText = My.Forms.MainForm2.CodePageCombo.SelectedValue
         Me._font = My.Forms.MainForm2.CurrentFont
-        Me.CharMapView.CodePage = lvedSelection.Id
+        Me.CharMapView.CodePage = codePageItem.Id
         Me.CharMapView.Editable = False
         With My.Forms.MainForm2.CharMapView
             For CharacterCode As Integer = 0 To 255
@@ -158,26 +158,26 @@ Public Class ExportForm
 
         For Index As Integer = 0 To Me._glyphs.Count - 1
 
-            ' Only checked glyphs widen the shared box. bou(0) is taken as the lower corner and
-            ' bou(1) as the upper.
+            ' Only checked glyphs widen the shared box. bounds(0) is taken as the lower corner and
+            ' bounds(1) as the upper.
             If Me.CharMapView.IsSelected(Me._glyphs(Index).Index) Then
 
-                Dim bou As Point() = Me._glyphs(Index).GetContentBounds()
+                Dim bounds As Point() = Me._glyphs(Index).GetContentBounds()
 
 
                 'lower
-                If bou(0).X < Me._minX Then
-                    Me._minX = bou(0).X
+                If bounds(0).X < Me._minX Then
+                    Me._minX = bounds(0).X
                 End If
-                If bou(0).Y < Me._minY Then
-                    Me._minY = bou(0).Y
+                If bounds(0).Y < Me._minY Then
+                    Me._minY = bounds(0).Y
                 End If
                 'upper
-                If bou(1).X > Me._maxX Then
-                    Me._maxX = bou(1).X
+                If bounds(1).X > Me._maxX Then
+                    Me._maxX = bounds(1).X
                 End If
-                If bou(1).Y > Me._maxY Then
-                    Me._maxY = bou(1).Y
+                If bounds(1).Y > Me._maxY Then
+                    Me._maxY = bounds(1).Y
                 End If
             End If
 

@@ -143,12 +143,12 @@ Public Class TemplateMapControl
     ''' </summary>
     Private Sub CellLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim idx As Label = CType(sender, Label)
+        Dim lbl As Label = CType(sender, Label)
         Dim f As Boolean = False
         Dim i As Integer = 0
 
         Do
-            If idx.Equals(cellLabels(i)) Then
+            If lbl.Equals(cellLabels(i)) Then
                 HoveredIndex = i
                 f = True
                 Exit Do
@@ -212,14 +212,14 @@ Public Class TemplateMapControl
     End Sub
 
     Private Sub CellLabel_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim idx As Label = CType(sender, Label)
+        Dim lbl As Label = CType(sender, Label)
 
         ' The search starts at 32, so double-clicking a control-code cell never matches and raises
         ' nothing.
         Dim i As Integer = 32
 
         Do
-            If cellLabels(i).Equals(idx) Then
+            If cellLabels(i).Equals(lbl) Then
                 LastClickedCell = CByte(i)
 
                 RaiseEvent CellDoubleClicked()
