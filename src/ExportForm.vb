@@ -1,4 +1,3 @@
-Imports System.Drawing.Bitmap
 Imports System.Text.RegularExpressions
 
 Public Class ExportForm
