@@ -343,7 +343,7 @@ Public Class ExportForm
                                                                       Me._fileSize, Me._minX, _
                                                                       Me._minY, Me._maxX, _
                                                                       Me._maxY)
-            exportDialog.PascalText.Text = HexDumpReport.BuildDumpText(exportDialog.FontData, _
+            exportDialog.ParameterText.Text = HexDumpReport.BuildDumpText(exportDialog.FontData, _
                                                                        StringTable.ReadString(1914), Me._font, Me._glyphs, _
                                                                        Me._firstCode, Me._lastCode, _
                                                                        Me._fileSize, Me._minX, _
@@ -365,7 +365,7 @@ Public Class ExportForm
                                                                         Me._fileSize, Me._minX, _
                                                                         Me._minY, Me._maxX, _
                                                                         Me._maxY)
-            exportDialog.PascalText.Text = HexDumpReport.BuildDumpReport(StringTable.ReadString(1914), _
+            exportDialog.ParameterText.Text = HexDumpReport.BuildDumpReport(StringTable.ReadString(1914), _
                                                                          Me._font, Me._glyphs, _
                                                                          Me._firstCode, Me._lastCode, _
                                                                          Me._fileSize, Me._minX, _
@@ -391,7 +391,7 @@ Public Class ExportForm
                                                                         Me._fileSize, Me._minX, _
                                                                         Me._minY, Me._maxX, _
                                                                         Me._maxY)
-            exportDialog.PascalText.Text = HexDumpReport.BuildDumpByMode(StringTable.ReadString(1914), Me._font, _
+            exportDialog.ParameterText.Text = HexDumpReport.BuildDumpByMode(StringTable.ReadString(1914), Me._font, _
                                                                          Me._exportFormat, _
                                                                          Me._glyphs, _
                                                                          Me._firstCode, Me._lastCode, _

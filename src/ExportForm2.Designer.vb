@@ -31,8 +31,8 @@ Partial Class ExportForm2
         Me.CodeText = New System.Windows.Forms.TextBox
         Me.BytesTab = New System.Windows.Forms.TabPage
         Me.BytesText = New System.Windows.Forms.TextBox
-        Me.PascalTab = New System.Windows.Forms.TabPage
-        Me.PascalText = New System.Windows.Forms.TextBox
+        Me.ParameterTab = New System.Windows.Forms.TabPage
+        Me.ParameterText = New System.Windows.Forms.TextBox
         Me.TabImages = New System.Windows.Forms.ImageList(Me.components)
         Me.ButtonPanel = New System.Windows.Forms.Panel
         Me.CloseButton = New System.Windows.Forms.Button
@@ -42,7 +42,7 @@ Partial Class ExportForm2
         Me.MainTabs.SuspendLayout()
         Me.CodeTab.SuspendLayout()
         Me.BytesTab.SuspendLayout()
-        Me.PascalTab.SuspendLayout()
+        Me.ParameterTab.SuspendLayout()
         Me.ButtonPanel.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -50,7 +50,7 @@ Partial Class ExportForm2
         '
         Me.MainTabs.Controls.Add(Me.CodeTab)
         Me.MainTabs.Controls.Add(Me.BytesTab)
-        Me.MainTabs.Controls.Add(Me.PascalTab)
+        Me.MainTabs.Controls.Add(Me.ParameterTab)
         Me.MainTabs.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MainTabs.ImageList = Me.TabImages
         Me.MainTabs.Location = New System.Drawing.Point(0, 0)
@@ -111,31 +111,31 @@ Partial Class ExportForm2
         Me.BytesText.TabIndex = 1
         Me.BytesText.WordWrap = False
         '
-        'PascalTab
+        'ParameterTab
         '
-        Me.PascalTab.Controls.Add(Me.PascalText)
-        Me.PascalTab.ImageIndex = 2
-        Me.PascalTab.Location = New System.Drawing.Point(4, 39)
-        Me.PascalTab.Name = "tabP"
-        Me.PascalTab.Padding = New System.Windows.Forms.Padding(3)
-        Me.PascalTab.Size = New System.Drawing.Size(781, 464)
-        Me.PascalTab.TabIndex = 3
-        Me.PascalTab.Text = "Parameter File"
-        Me.PascalTab.UseVisualStyleBackColor = True
+        Me.ParameterTab.Controls.Add(Me.ParameterText)
+        Me.ParameterTab.ImageIndex = 2
+        Me.ParameterTab.Location = New System.Drawing.Point(4, 39)
+        Me.ParameterTab.Name = "tabP"
+        Me.ParameterTab.Padding = New System.Windows.Forms.Padding(3)
+        Me.ParameterTab.Size = New System.Drawing.Size(781, 464)
+        Me.ParameterTab.TabIndex = 3
+        Me.ParameterTab.Text = "Parameter File"
+        Me.ParameterTab.UseVisualStyleBackColor = True
         '
-        'PascalText
+        'ParameterText
         '
-        Me.PascalText.BackColor = System.Drawing.SystemColors.Window
-        Me.PascalText.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PascalText.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
-        Me.PascalText.Location = New System.Drawing.Point(3, 3)
-        Me.PascalText.Multiline = True
-        Me.PascalText.Name = "CManfakeInfinix"
-        Me.PascalText.ReadOnly = True
-        Me.PascalText.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.PascalText.Size = New System.Drawing.Size(775, 458)
-        Me.PascalText.TabIndex = 0
-        Me.PascalText.WordWrap = False
+        Me.ParameterText.BackColor = System.Drawing.SystemColors.Window
+        Me.ParameterText.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ParameterText.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.ParameterText.Location = New System.Drawing.Point(3, 3)
+        Me.ParameterText.Multiline = True
+        Me.ParameterText.Name = "CManfakeInfinix"
+        Me.ParameterText.ReadOnly = True
+        Me.ParameterText.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.ParameterText.Size = New System.Drawing.Size(775, 458)
+        Me.ParameterText.TabIndex = 0
+        Me.ParameterText.WordWrap = False
         '
         'TabImages
         '
@@ -223,8 +223,8 @@ Partial Class ExportForm2
         Me.CodeTab.PerformLayout()
         Me.BytesTab.ResumeLayout(False)
         Me.BytesTab.PerformLayout()
-        Me.PascalTab.ResumeLayout(False)
-        Me.PascalTab.PerformLayout()
+        Me.ParameterTab.ResumeLayout(False)
+        Me.ParameterTab.PerformLayout()
         Me.ButtonPanel.ResumeLayout(False)
         Me.ResumeLayout(False)
 
@@ -239,7 +239,7 @@ Partial Class ExportForm2
     Friend WithEvents SaveTextButton As System.Windows.Forms.Button
     Friend WithEvents CopyButton As System.Windows.Forms.Button
     Friend WithEvents BytesText As System.Windows.Forms.TextBox
-    Friend WithEvents PascalTab As System.Windows.Forms.TabPage
-    Friend WithEvents PascalText As System.Windows.Forms.TextBox
+    Friend WithEvents ParameterTab As System.Windows.Forms.TabPage
+    Friend WithEvents ParameterText As System.Windows.Forms.TextBox
     Friend WithEvents SaveBinaryButton As System.Windows.Forms.Button
 End Class

@@ -18,8 +18,8 @@ Public Class ExportForm2
             System.Windows.Forms.Clipboard.SetText(CodeText.Text)
         ElseIf MainTabs.SelectedTab.Equals(BytesTab) = True Then
             System.Windows.Forms.Clipboard.SetText(BytesText.Text)
-        ElseIf MainTabs.SelectedTab.Equals(PascalTab) = True Then
-            System.Windows.Forms.Clipboard.SetText(PascalText.Text)
+        ElseIf MainTabs.SelectedTab.Equals(ParameterTab) = True Then
+            System.Windows.Forms.Clipboard.SetText(ParameterText.Text)
         End If
     End Sub
 
@@ -39,10 +39,10 @@ Public Class ExportForm2
         ElseIf MainTabs.SelectedTab.Equals(BytesTab) = True Then
             sfd.Filter = "console files (*.txt)|*.txt"
             curText = BytesText.Text
-        ElseIf MainTabs.SelectedTab.Equals(PascalTab) = True Then
+        ElseIf MainTabs.SelectedTab.Equals(ParameterTab) = True Then
             'Parameter-File
             sfd.Filter = "ASCII text files (*.txt)|*.txt"
-            curText = PascalText.Text
+            curText = ParameterText.Text
         End If
 
         sfd.ShowDialog()
