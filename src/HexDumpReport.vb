@@ -69,7 +69,7 @@ Module HexDumpReport
         Dim datSuffix As String = ""
         Dim find As Boolean = False
         Dim builder As New StringBuilder("")
-        Dim Ns As String = ""
+        Dim indexSymbol As String = ""
         Dim dataSymbol As String = ""
         Dim pointer As Integer = 0
 
@@ -92,19 +92,19 @@ Module HexDumpReport
                 prefix = StringTable.ReadString(3730)
                 datPrefix = String.Format(StringTable.ReadString(3735), header)
                 datSuffix = StringTable.ReadString(3796)
-                Ns = StringTable.ReadString(3801)
+                indexSymbol = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
             Case StringTable.ReadString(1909)
                 prefix = StringTable.ReadString(3869)
                 datPrefix = String.Format(StringTable.ReadString(3872), header, fileSize)
                 datSuffix = StringTable.ReadString(3925)
-                Ns = StringTable.ReadString(3928)
+                indexSymbol = StringTable.ReadString(3928)
                 dataSymbol = StringTable.ReadString(3951)
             Case StringTable.ReadString(1914)
                 prefix = StringTable.ReadString(3869)
                 datPrefix = String.Format(StringTable.ReadString(3992), header, fileSize)
                 datSuffix = StringTable.ReadString(4061)
-                Ns = StringTable.ReadString(3801)
+                indexSymbol = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
         End Select
 
@@ -188,7 +188,7 @@ Module HexDumpReport
                 End If
 
             Next
-            builder.Append(Ns & j & StringTable.ReadString(4066))
+            builder.Append(indexSymbol & j & StringTable.ReadString(4066))
         Next
 
         For j = 0 To symbols.Count - 1
@@ -237,7 +237,7 @@ Module HexDumpReport
 
         Dim builder As New StringBuilder("")
 
-        Dim Ns As String = ""
+        Dim indexSymbol As String = ""
         Dim dataSymbol As String = ""
 
         Dim bSize = CUInt(8 * BitsToBytes(CUShort(maxX - minX) + 1))
@@ -253,7 +253,7 @@ Module HexDumpReport
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           (CUShort(maxX - minX) + 1).ToString, (CUShort(maxY - minY) + 1).ToString)
                 datSuffix = StringTable.ReadString(3796)
-                Ns = StringTable.ReadString(3801)
+                indexSymbol = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
 
             Case StringTable.ReadString(1909)
@@ -263,7 +263,7 @@ Module HexDumpReport
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(3925)
-                Ns = StringTable.ReadString(3928)
+                indexSymbol = StringTable.ReadString(3928)
                 dataSymbol = StringTable.ReadString(3951)
 
             Case StringTable.ReadString(1914)
@@ -273,7 +273,7 @@ Module HexDumpReport
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(4061)
-                Ns = StringTable.ReadString(3801)
+                indexSymbol = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
 
         End Select
@@ -325,7 +325,7 @@ Module HexDumpReport
             For n = 0 To 3
                 builder.Append(AppendHexByte(prefix, bytes(n)) & StringTable.ReadString(4071))
             Next
-            builder.Append(Ns & i & StringTable.ReadString(4066))
+            builder.Append(indexSymbol & i & StringTable.ReadString(4066))
         Next
 
         builder.Append(tab)
@@ -372,7 +372,7 @@ Module HexDumpReport
         Dim find As Boolean = False
         Dim builder As New StringBuilder("")
         Dim bitsPerPixel As Byte
-        Dim Ns As String = ""
+        Dim indexSymbol As String = ""
         Dim dataSymbol As String = ""
 
 
@@ -399,7 +399,7 @@ Module HexDumpReport
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           (CUShort(maxX - minX) + 1).ToString, (CUShort(maxY - minY) + 1).ToString)
                 datSuffix = StringTable.ReadString(3796)
-                Ns = StringTable.ReadString(3801)
+                indexSymbol = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
             Case StringTable.ReadString(1909)
                 prefix = StringTable.ReadString(3869)
@@ -408,7 +408,7 @@ Module HexDumpReport
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(3925)
-                Ns = StringTable.ReadString(3928)
+                indexSymbol = StringTable.ReadString(3928)
                 dataSymbol = StringTable.ReadString(3951)
             Case StringTable.ReadString(1914)
                 prefix = StringTable.ReadString(3869)
@@ -417,7 +417,7 @@ Module HexDumpReport
                                           Regex.Replace(f.Style.ToString, StringTable.ReadString(1896), StringTable.ReadString(1901)),
                                           CUShort(maxX - minX) + 1, CUShort(maxY - minY) + 1, fileSize)
                 datSuffix = StringTable.ReadString(4061)
-                Ns = StringTable.ReadString(3801)
+                indexSymbol = StringTable.ReadString(3801)
                 dataSymbol = StringTable.ReadString(3826)
         End Select
 

@@ -26,12 +26,12 @@ Partial Public Class PixelCanvas
             ' Cell counts are taken with the old size before it changes, so the grid keeps its
             ' cell count and only the control resizes. For example, an 80x48 client at size 8 is
             ' 10x6 cells, and setting 4 gives 40x24.
-            Dim idc1 As Integer
-            Dim idc2 As Integer
-            idc1 = Me.ClientSize.Width \ m_PixelSize
-            idc2 = Me.ClientSize.Height \ m_PixelSize
+            Dim cellsWide As Integer
+            Dim cellsHigh As Integer
+            cellsWide = Me.ClientSize.Width \ m_PixelSize
+            cellsHigh = Me.ClientSize.Height \ m_PixelSize
             m_PixelSize = Value
-            Me.ClientSize = New Size(idc1 * m_PixelSize, idc2 * m_PixelSize)
+            Me.ClientSize = New Size(cellsWide * m_PixelSize, cellsHigh * m_PixelSize)
             Me.Invalidate()
         End Set
     End Property
